@@ -21,7 +21,7 @@ Public Class Form1
     Public SelectedObjPoint As Point
     Dim pen1 As Pen
     Dim g As Graphics
-    Friend WithEvents prntDoc As PrintDocument
+    Friend WithEvents prntDoc As New PrintDocument
     Dim InTarget As Boolean
     Dim Target As Rectangle
 
@@ -45,11 +45,11 @@ Public Class Form1
 
     Const WM_HOTKEY As Integer = &H312
 
-    Dim loading As Boolean
-    Dim sc As clsScreenCapture
+    Dim loading As Boolean = True
+    Dim sc As New clsScreenCapture
     Public regShell As Microsoft.Win32.RegistryKey
-    Public regKey As Microsoft.Win32.RegistryKey
-    Dim ignoreClose As Boolean
+    Public regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser
+    Dim ignoreClose As Boolean = True
 
 
     Private Declare Function RegisterHotKey Lib "user32" ( _
@@ -79,7 +79,7 @@ Public Class Form1
         ' e.Modifiers must equal Control exactly, so Ctrl+Shift+S and similar combinations do not
         ' match. KeyPreview lets the form see these keys before child controls do.
         If e.KeyCode = Keys.S AndAlso e.Modifiers = Windows.Forms.Keys.Control Then
-            Me.cmdSalvar.PerformClick()
+            Me.cmdSalvar.ShowDropDown()
         ElseIf e.KeyCode = Keys.C AndAlso e.Modifiers = Windows.Forms.Keys.Control Then
             Me.cmdCopiar.PerformClick()
         ElseIf e.KeyCode = Keys.N AndAlso e.Modifiers = Windows.Forms.Keys.Control Then
@@ -108,7 +108,7 @@ Public Class Form1
         ' scChoice must be 1, 2 or 3, or the lookup yields Nothing and setting Checked throws.
         DirectCast(Controls.Item("rb" & My.Settings.scChoice), RadioButton).Checked = True
         Me.CheckBox1.Checked = My.Settings.runPaint
-        ' loading is already False here, so the rb and CheckBox1 assignments below fire their
+        ' loading turns False here, so the rb and CheckBox1 assignments below fire their
         ' CheckedChanged handlers. Those handlers write scChoice and runPaint back to My.Settings,
         ' which means the registry values override what was read on the two lines above.
         loading = False

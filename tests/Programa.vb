@@ -1,0 +1,143 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program as its start does (My.Application on a thread of its own, with Form1 as the
+''' main form) and acts on it as a user would: keys and mouse through xdotool, dialogs answered by
+''' clicking their buttons.
+''' </summary>
+Module Programa
+
+    Private janela As Form1
+    Private tela As Form
+    ''' <summary>Captures go to Destino = Pasta, so their files stand in Pasta's parent.</summary>
+    Public ReadOnly Pasta As String = Path.Combine(Path.GetTempPath(), "capturas" & Process.GetCurrentProcess().Id, "destino")
+    Public ReadOnly Produto As String = GetType(Form1).Assembly.GetName().Name
+    ''' <summary>What the test draws on the screen: each pixel's colour comes from its position.</summary>
+    Public ReadOnly Desenho As Bitmap = Padrao(Screen.PrimaryScreen.Bounds.Size)
+
+    Function Padrao(ByVal tamanho As Size) As Bitmap
+        Dim imagem As New Bitmap(tamanho.Width, tamanho.Height)
+        For x As Integer = 0 To tamanho.Width - 1
+            For y As Integer = 0 To tamanho.Height - 1
+                imagem.SetPixel(x, y, Color.FromArgb(x Mod 256, y Mod 256, ((x \ 256) * 40 + (y \ 256) * 7) Mod 256))
+            Next
+        Next
+        Return imagem
+    End Function
+
+    ''' <summary>The program's main form, started again when a test has ended the program.</summary>
+    Function Principal() As Form1
+        If janela Is Nothing OrElse janela.IsDisposed Then
+            Directory.CreateDirectory(Pasta)
+            Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME") & "/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run")
+            SaveSetting(Produto, "Configuracoes", "Destino", Pasta)
+            Dim programa As New Thread(Sub() CapturaDeTela.My.MyProject.Application.Run(New String() {}))
+            programa.SetApartmentState(ApartmentState.STA)
+            programa.IsBackground = True
+            programa.Start()
+            Esperar(Function() Application.OpenForms("Form1") IsNot Nothing AndAlso Application.OpenForms("Form1").Visible)
+            janela = Application.OpenForms("Form1")
+            Ui(Sub()
+                   tela = New Form With {.FormBorderStyle = FormBorderStyle.None, .StartPosition = FormStartPosition.Manual, .Bounds = Screen.PrimaryScreen.Bounds, .BackgroundImage = Desenho, .ShowInTaskbar = False}
+                   tela.Show()
+               End Sub)
+        End If
+        Return janela
+    End Function
+
+    Sub Ui(ByVal acao As Action)
+        Principal().Invoke(acao)
+    End Sub
+
+    Function Ui(Of T)(ByVal funcao As Func(Of T)) As T
+        Return CType(Principal().Invoke(funcao), T)
+    End Function
+
+    Sub Esperar(ByVal condicao As Func(Of Boolean), Optional ByVal segundos As Integer = 15)
+        Dim fim As Date = Now.AddSeconds(segundos)
+        While Not condicao()
+            Assert.True(Now < fim, "timed out")
+            Thread.Sleep(50)
+        End While
+    End Sub
+
+    Sub Xdotool(ByVal args As String)
+        Process.Start("xdotool", args).WaitForExit()
+        Thread.Sleep(300)
+    End Sub
+
+    ''' <summary>The capture files written since the given list was taken.</summary>
+    Function Capturas() As String()
+        Return Directory.GetFiles(Path.GetDirectoryName(Pasta)).Where(Function(f) Path.GetFileName(f).StartsWith("destino\imagem")).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Hides the program to the tray, shows the test's screen, presses Print Screen and waits until
+    ''' the press has been handled. Returns the capture file written, or Nothing.
+    ''' </summary>
+    Function Capturar(Optional ByVal modo As Integer = 1, Optional ByVal memoria As String = "Não") As String
+        SaveSetting(Produto, "Configuracoes", "Memoria", memoria)
+        Dim f As Form1 = Principal()
+        Ui(Sub()
+               CapturaDeTela.My.Settings.scChoice = modo
+               f.cmdImprimir.Visible = False
+               f.WindowState = FormWindowState.Minimized
+               tela.Activate()
+           End Sub)
+        Dim antes As String() = Capturas()
+        Xdotool("key Print")
+        Esperar(Function() Ui(Function() f.cmdImprimir.Visible))
+        Return Capturas().Except(antes).SingleOrDefault()
+    End Function
+
+    ''' <summary>
+    ''' Answers the next dialog that shows a button with this text: types the file name, where one
+    ''' is given, and clicks the button. Returns the dialog's title.
+    ''' </summary>
+    Function Responder(ByVal botao As String, Optional ByVal arquivo As String = Nothing) As Func(Of String)
+        Dim titulo As String = Nothing
+        Dim resposta As New Thread(
+            Sub()
+                Dim fim As Date = Now.AddSeconds(15)
+                While titulo Is Nothing AndAlso Now < fim
+                    For Each dialogo As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                        Dim alvo As Button = Controles(dialogo).OfType(Of Button).FirstOrDefault(Function(b) b.Text = botao)
+                        If alvo IsNot Nothing AndAlso dialogo.Visible Then
+                            dialogo.Invoke(Sub()
+                                               If arquivo IsNot Nothing Then
+                                                   Dim rotulo As Control = Controles(dialogo).First(Function(c) c.Text = "File name:")
+                                                   Controles(dialogo).Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) Math.Abs(c.Top - rotulo.Top)).First().Text = arquivo
+                                               End If
+                                               titulo = dialogo.Text
+                                               alvo.PerformClick()
+                                           End Sub)
+                        End If
+                    Next
+                    Thread.Sleep(200)
+                End While
+            End Sub)
+        resposta.IsBackground = True
+        resposta.Start()
+        Return Function()
+                   resposta.Join()
+                   Return titulo
+               End Function
+    End Function
+
+    Function Controles(ByVal pai As Control) As IEnumerable(Of Control)
+        Return pai.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Controles(c)))
+    End Function
+
+    ''' <summary>Whether the image holds the test's drawing of the screen at that rectangle.</summary>
+    Function MostraDesenho(ByVal imagem As Bitmap, ByVal area As Rectangle) As Boolean
+        If imagem.Size <> area.Size Then Return False
+        For x As Integer = 0 To area.Width - 1 Step 7
+            For y As Integer = 0 To area.Height - 1 Step 7
+                If imagem.GetPixel(x, y).ToArgb() <> Desenho.GetPixel(area.X + x, area.Y + y).ToArgb() Then Return False
+            Next
+        Next
+        Return True
+    End Function
+End Module
