@@ -2,8 +2,8 @@
    program's folder. RegisterHotKey grabs the Print Screen key (vk 44) on the root window with the
    modifiers given; while the grab holds, each press reaches the registering window as WM_HOTKEY
    (posted through Mono's _SWF_PostMessageAtom ClientMessage) with wParam = id. GetForegroundWindow
-   and GetWindowRect answer from X11: the focused top-level window and its rectangle on the screen
-   (the whole screen for window 0). */
+   and GetWindowRect answer from X11: the focused top-level window (where it is hidden, the topmost
+   visible one) and its rectangle on the screen (the whole screen for window 0). */
 #include <X11/Xlib.h>
 #include <X11/keysym.h>
 #include <pthread.h>
@@ -53,6 +53,7 @@ static void post_hotkey(Display *dpy, HotKey *hk) {
 static void *listen_keys(void *unused) {
     Display *dpy = XOpenDisplay(NULL);
     if (!dpy) return NULL;
+    pthread_detach(pthread_self());
     for (;;) {
         pthread_mutex_lock(&lock);
         for (int i = 0; i < MAX_HOTKEYS; i++) {
@@ -68,9 +69,16 @@ static void *listen_keys(void *unused) {
                 if (hotkeys[i].state == 2 && hotkeys[i].mods == mods) post_hotkey(dpy, &hotkeys[i]);
         }
         XFlush(dpy);
+        int active = 0;
+        for (int i = 0; i < MAX_HOTKEYS; i++) active |= hotkeys[i].state != 0;
+        if (!active) break;
         pthread_mutex_unlock(&lock);
         usleep(10000);
     }
+    /* No hotkey is left: the thread ends, and the next RegisterHotKey starts another. */
+    started = 0;
+    XCloseDisplay(dpy);
+    pthread_mutex_unlock(&lock);
     return NULL;
 }
 
@@ -103,7 +111,14 @@ int UnregisterHotKey(void *hwnd, int id) {
     return done;
 }
 
-/* The top-level window (a child of the root) that holds the input focus, or 0. */
+static int viewable(Display *dpy, Window w) {
+    XWindowAttributes attr;
+    return XGetWindowAttributes(dpy, w, &attr) && attr.map_state == IsViewable && !attr.override_redirect &&
+           attr.width > 1 && attr.height > 1;
+}
+
+/* The top-level window (a child of the root) that holds the input focus. Where that window is
+   hidden, the topmost visible one, as Windows hands the activation on; 0 where there is none. */
 void *GetForegroundWindow(void) {
     Display *dpy = XOpenDisplay(NULL);
     Window focus = 0, root, parent, *children;
@@ -116,6 +131,11 @@ void *GetForegroundWindow(void) {
         if (children) XFree(children);
         if (parent == root) break;
         focus = parent;
+    }
+    if (focus && !viewable(dpy, focus) && XQueryTree(dpy, DefaultRootWindow(dpy), &root, &parent, &children, &n)) {
+        for (focus = 0; n > 0 && !focus; n--)
+            if (viewable(dpy, children[n - 1])) focus = children[n - 1];
+        if (children) XFree(children);
     }
     XCloseDisplay(dpy);
     return (void *)focus;

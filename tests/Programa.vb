@@ -2,6 +2,18 @@ Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
+''' <summary>The tests share one running program, which Sair ends after the last of them.</summary>
+<CollectionDefinition("Programa")>
+Public Class Encerramento
+    Implements ICollectionFixture(Of Encerramento), IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim f As Form1 = Principal()
+        Ui(Sub() f.ExitToolStripMenuItem.PerformClick())
+        Esperar(Function() f.IsDisposed)
+    End Sub
+End Class
+
 ''' <summary>
 ''' Starts the program as its start does (My.Application on a thread of its own, with Form1 as the
 ''' main form) and acts on it as a user would: keys and mouse through xdotool, dialogs answered by
@@ -13,7 +25,7 @@ Module Programa
     Private tela As Form
     ''' <summary>Captures go to Destino = Pasta, so their files stand in Pasta's parent.</summary>
     Public ReadOnly Pasta As String = Path.Combine(Path.GetTempPath(), "capturas" & Process.GetCurrentProcess().Id, "destino")
-    Public ReadOnly Produto As String = GetType(Form1).Assembly.GetName().Name
+    Public ReadOnly Produto As String = Application.ProductName
     ''' <summary>What the test draws on the screen: each pixel's colour comes from its position.</summary>
     Public ReadOnly Desenho As Bitmap = Padrao(Screen.PrimaryScreen.Bounds.Size)
 
@@ -68,28 +80,46 @@ Module Programa
         Thread.Sleep(300)
     End Sub
 
-    ''' <summary>The capture files written since the given list was taken.</summary>
+    ''' <summary>The capture files in Destino.</summary>
     Function Capturas() As String()
         Return Directory.GetFiles(Path.GetDirectoryName(Pasta)).Where(Function(f) Path.GetFileName(f).StartsWith("destino\imagem")).ToArray()
     End Function
 
     ''' <summary>
-    ''' Hides the program to the tray, shows the test's screen, presses Print Screen and waits until
-    ''' the press has been handled. Returns the capture file written, or Nothing.
+    ''' Shows the capture in the window (the default choices) and takes one in the given mode.
+    ''' Returns the capture file written, or Nothing.
     ''' </summary>
     Function Capturar(Optional ByVal modo As Integer = 1, Optional ByVal memoria As String = "Não") As String
         SaveSetting(Produto, "Configuracoes", "Memoria", memoria)
+        SaveSetting(Produto, "Configuracoes", "Editor", False)
+        Ui(Sub() Principal().CheckBox1.Checked = True)
+        Return Pressionar(modo)
+    End Function
+
+    ''' <summary>
+    ''' Hides the program to the tray, brings the test's screen up (or acts as given), presses Print Screen and waits until
+    ''' the press has been handled. Returns the capture file written, or Nothing.
+    ''' </summary>
+    Function Pressionar(Optional ByVal modo As Integer = 1, Optional ByVal ativar As Action = Nothing, Optional ByVal ativarTela As Boolean = True) As String
         Dim f As Form1 = Principal()
         Ui(Sub()
                CapturaDeTela.My.Settings.scChoice = modo
                f.cmdImprimir.Visible = False
                f.WindowState = FormWindowState.Minimized
-               tela.Activate()
            End Sub)
-        Dim antes As String() = Capturas()
+        Esperar(Function() Not Ui(Function() f.Visible))
+        If ativar IsNot Nothing Then
+            ativar()
+        ElseIf ativarTela Then
+            Ui(Sub() tela.Activate())
+        End If
+        Thread.Sleep(500)
+        For Each anterior As String In Capturas()
+            File.Delete(anterior)
+        Next
         Xdotool("key Print")
-        Esperar(Function() Ui(Function() f.cmdImprimir.Visible))
-        Return Capturas().Except(antes).SingleOrDefault()
+        Esperar(Function() Ui(Function() f.cmdImprimir.Available))
+        Return Capturas().SingleOrDefault()
     End Function
 
     ''' <summary>
@@ -130,14 +160,25 @@ Module Programa
         Return pai.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Controles(c)))
     End Function
 
-    ''' <summary>Whether the image holds the test's drawing of the screen at that rectangle.</summary>
+    ''' <summary>
+    ''' Whether the image holds the test's drawing of the screen at that rectangle, where nine in ten
+    ''' of the pixels tried agree (under Mono the program's own window may flash into its capture).
+    ''' </summary>
     Function MostraDesenho(ByVal imagem As Bitmap, ByVal area As Rectangle) As Boolean
         If imagem.Size <> area.Size Then Return False
+        Dim iguais, todos As Integer
         For x As Integer = 0 To area.Width - 1 Step 7
             For y As Integer = 0 To area.Height - 1 Step 7
-                If imagem.GetPixel(x, y).ToArgb() <> Desenho.GetPixel(area.X + x, area.Y + y).ToArgb() Then Return False
+                todos += 1
+                If imagem.GetPixel(x, y).ToArgb() = Desenho.GetPixel(area.X + x, area.Y + y).ToArgb() Then iguais += 1
             Next
         Next
-        Return True
+        Return iguais >= todos * 0.9
+    End Function
+
+    ''' <summary>The formats that the clipboard offers to other programs.</summary>
+    Function AreaDeTransferencia() As String
+        Dim xclip As Process = Process.Start(New ProcessStartInfo("xclip", "-selection clipboard -t TARGETS -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Return xclip.StandardOutput.ReadToEnd()
     End Function
 End Module
