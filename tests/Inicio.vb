@@ -103,6 +103,7 @@ Public Class Inicio
         Dim f As Form1 = Principal()
         Dim respondido As Func(Of String) = Responder("OK")
         Ui(Sub() f.ToolStripButton6.PerformClick())
-        Assert.Equal("Sobre " & Ui(Function() f.Text), respondido())
+        Assert.StartsWith("Sobre " & Ui(Function() f.Text) & vbLf, respondido())
+        Assert.Contains("Para iniciar pressione a tecla PrtScr do seu teclado.", respondido())
     End Sub
 End Class

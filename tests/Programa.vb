@@ -123,24 +123,21 @@ Module Programa
     End Function
 
     ''' <summary>
-    ''' Answers the next dialog that shows a button with this text: types the file name, where one
-    ''' is given, and clicks the button. Returns the dialog's title.
+    ''' Answers the next dialog that shows a button with this text: fills it as given and clicks the
+    ''' button. Returns its title and the texts it holds, or Nothing where none came.
     ''' </summary>
-    Function Responder(ByVal botao As String, Optional ByVal arquivo As String = Nothing) As Func(Of String)
-        Dim titulo As String = Nothing
+    Function Responder(ByVal botao As String, Optional ByVal preencher As Action(Of Form) = Nothing, Optional ByVal segundos As Integer = 15) As Func(Of String)
+        Dim textos As String = Nothing
         Dim resposta As New Thread(
             Sub()
-                Dim fim As Date = Now.AddSeconds(15)
-                While titulo Is Nothing AndAlso Now < fim
+                Dim fim As Date = Now.AddSeconds(segundos)
+                While textos Is Nothing AndAlso Now < fim
                     For Each dialogo As Form In Application.OpenForms.Cast(Of Form).ToArray()
                         Dim alvo As Button = Controles(dialogo).OfType(Of Button).FirstOrDefault(Function(b) b.Text = botao)
                         If alvo IsNot Nothing AndAlso dialogo.Visible Then
                             dialogo.Invoke(Sub()
-                                               If arquivo IsNot Nothing Then
-                                                   Dim rotulo As Control = Controles(dialogo).First(Function(c) c.Text = "File name:")
-                                                   Controles(dialogo).Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) Math.Abs(c.Top - rotulo.Top)).First().Text = arquivo
-                                               End If
-                                               titulo = dialogo.Text
+                                               If preencher IsNot Nothing Then preencher(dialogo)
+                                               textos = dialogo.Text & vbLf & String.Join(vbLf, dialogo.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) c.GetValue(dialogo)))
                                                alvo.PerformClick()
                                            End Sub)
                         End If
@@ -152,8 +149,40 @@ Module Programa
         resposta.Start()
         Return Function()
                    resposta.Join()
-                   Return titulo
+                   Return textos
                End Function
+    End Function
+
+    ''' <summary>Types the file name into a file dialog.</summary>
+    Function NomeDoArquivo(ByVal arquivo As String) As Action(Of Form)
+        Return Sub(dialogo)
+                   Dim rotulo As Control = Controles(dialogo).First(Function(c) c.Text = "File name:")
+                   Controles(dialogo).Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) Math.Abs(c.Top - rotulo.Top)).First().Text = arquivo
+               End Sub
+    End Function
+
+    ''' <summary>Raises a mouse or key event on the control, as the pointer or the keyboard does.</summary>
+    Sub Evento(ByVal controle As Control, ByVal nome As String, ByVal argumentos As EventArgs)
+        Ui(Sub() controle.GetType().GetMethod(nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {argumentos.GetType()}, Nothing).Invoke(controle, {argumentos}))
+    End Sub
+
+    Sub Mouse(ByVal controle As Control, ByVal nome As String, ByVal x As Integer, ByVal y As Integer, Optional ByVal botao As MouseButtons = MouseButtons.Left)
+        Evento(controle, nome, New MouseEventArgs(botao, 1, x, y, 0))
+    End Sub
+
+    ''' <summary>
+    ''' An overlay file of 40x20 in four quarters: white (top left), red, blue (bottom left), green.
+    ''' </summary>
+    Function Sobreposicao() As String
+        Dim arquivo As String = Path.Combine(Path.GetDirectoryName(Pasta), "sobreposicao.png")
+        Using imagem As New Bitmap(40, 20), g As Graphics = Graphics.FromImage(imagem)
+            g.FillRectangle(Brushes.White, 0, 0, 20, 10)
+            g.FillRectangle(Brushes.Red, 20, 0, 20, 10)
+            g.FillRectangle(Brushes.Blue, 0, 10, 20, 10)
+            g.FillRectangle(Brushes.Lime, 20, 10, 20, 10)
+            imagem.Save(arquivo)
+        End Using
+        Return arquivo
     End Function
 
     Function Controles(ByVal pai As Control) As IEnumerable(Of Control)
