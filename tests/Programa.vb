@@ -132,17 +132,21 @@ Module Programa
             Sub()
                 Dim fim As Date = Now.AddSeconds(segundos)
                 While textos Is Nothing AndAlso Now < fim
-                    For Each dialogo As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                        Dim alvo As Button = Controles(dialogo).OfType(Of Button).FirstOrDefault(Function(b) b.Text = botao)
-                        If alvo IsNot Nothing AndAlso dialogo.Visible Then
-                            dialogo.Invoke(Sub()
-                                               If preencher IsNot Nothing Then preencher(dialogo)
-                                               textos = dialogo.Text & vbLf & String.Join(vbLf, dialogo.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) c.GetValue(dialogo)))
-                                               alvo.PerformClick()
-                                           End Sub)
-                        End If
-                    Next
                     Thread.Sleep(200)
+                    Try
+                        For Each dialogo As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                            Dim alvo As Button = Controles(dialogo).OfType(Of Button).FirstOrDefault(Function(b) b.Text = botao)
+                            If alvo IsNot Nothing AndAlso dialogo.Visible Then
+                                dialogo.Invoke(Sub()
+                                                   If preencher IsNot Nothing Then preencher(dialogo)
+                                                   textos = dialogo.Text & vbLf & String.Join(vbLf, dialogo.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) c.GetValue(dialogo)))
+                                                   alvo.PerformClick()
+                                               End Sub)
+                            End If
+                        Next
+                    Catch ex As InvalidOperationException
+                        ' The forms changed while they were looked at: look again.
+                    End Try
                 End While
             End Sub)
         resposta.IsBackground = True
