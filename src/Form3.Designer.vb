@@ -94,7 +94,7 @@ Partial Class Form3
         '
         Me.rbRedondo.AutoSize = True
         Me.rbRedondo.Checked = True
-        Me.rbRedondo.Location = New System.Drawing.Point(280, 71)
+        Me.rbRedondo.Location = New System.Drawing.Point(300, 71)
         Me.rbRedondo.Name = "rbRedondo"
         Me.rbRedondo.TabIndex = 5
         Me.rbRedondo.Text = "Redondo"
