@@ -1,5 +1,3 @@
-Imports System.Drawing.Printing
-
 ''' <summary>Export of a capture: disk, clipboard, printer and e-mail.</summary>
 <Collection("Programa")>
 Public Class Exportar

@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 ''' <summary>The program starts as a tray program, keeps its settings and ends only by Sair.</summary>
 <Collection("Programa")>
 Public Class Inicio
