@@ -40,14 +40,10 @@ Public Class Captura
                janela.Show()
            End Sub)
         Xdotool("mousemove 200 150 click 1")
-        For Each anterior As String In Capturas()
-            File.Delete(anterior)
-        Next
         Dim antes As Date = Now
-        Xdotool("key Print")
-        Esperar(Function() Ui(Function() f.cmdImprimir.Available))
+        Dim arquivo As String = TeclaPrint()
         Ui(Sub() janela.Close())
-        Dim arquivo As String = Capturas().Single()
+        Assert.NotNull(arquivo)
         NomeDoMomento(arquivo, antes, Function(d) Replace(d.Replace("/", "-"), ":", "."))
         Using imagem As New Bitmap(arquivo)
             Assert.True(MostraDesenho(imagem, area))

@@ -5,7 +5,9 @@ Public Class Destaque
     <Fact>
     Sub ConfiguracoesGuardaNoOkECancelarNaoMuda()
         Dim f As Form1 = Principal()
-        For Each chave As String In {"Toque", "Memoria", "Espessura", "Tipo", "MarcaDagua"}
+        Dim chaves As String() = {"Toque", "Memoria", "Espessura", "Tipo", "MarcaDagua"}
+        Dim mostrados As Func(Of Form3, String) = Function(c) String.Join("|", c.txtToque.Text, c.chkMemoria.Checked, c.nudEspessura.Value, c.rbQuadrado.Checked, c.txtMarcaDagua.Text)
+        For Each chave As String In chaves
             Try
                 DeleteSetting(Produto, "Configuracoes", chave)
             Catch ex As ArgumentException
@@ -14,7 +16,7 @@ Public Class Destaque
         Dim abertos As String = Nothing
         Dim respondido As Func(Of String) = Responder("OK", Sub(d)
                                                                 Dim c As Form3 = d
-                                                                abertos = String.Join("|", c.txtToque.Text, c.chkMemoria.Checked, c.nudEspessura.Value, c.rbQuadrado.Checked, c.txtMarcaDagua.Text)
+                                                                abertos = mostrados(c)
                                                                 c.txtToque.Text = "/tmp/som.wav"
                                                                 c.chkMemoria.Checked = True
                                                                 c.nudEspessura.Value = 12
@@ -25,11 +27,11 @@ Public Class Destaque
         respondido()
         Assert.Equal("|False|7|False|", abertos)
         Dim guardados As String() = {"/tmp/som.wav", "Sim", "12", "1", "marca"}
-        Dim lidos As Func(Of String()) = Function() {"Toque", "Memoria", "Espessura", "Tipo", "MarcaDagua"}.Select(Function(c) GetSetting(Produto, "Configuracoes", c)).ToArray()
+        Dim lidos As Func(Of String()) = Function() chaves.Select(Function(c) GetSetting(Produto, "Configuracoes", c)).ToArray()
         Assert.Equal(guardados, lidos())
         respondido = Responder("Cancelar", Sub(d)
                                                Dim c As Form3 = d
-                                               abertos = String.Join("|", c.txtToque.Text, c.chkMemoria.Checked, c.nudEspessura.Value, c.rbQuadrado.Checked, c.txtMarcaDagua.Text)
+                                               abertos = mostrados(c)
                                                c.nudEspessura.Value = 3
                                                c.rbRedondo.Checked = True
                                            End Sub)

@@ -72,7 +72,7 @@ Public Class Exportar
     Sub CopiarECtrlCPoemAImagemNaAreaDeTransferencia()
         Dim f As Form1 = Principal()
         Capturar(1)
-        For Each copiar As Action In {Sub() f.cmdCopiar.PerformClick(), Sub() Evento(f, "OnKeyDown", New KeyEventArgs(Keys.C Or Keys.Control))}
+        For Each copiar As Action In {Sub() Ui(Sub() f.cmdCopiar.PerformClick()), Sub() Evento(f, "OnKeyDown", New KeyEventArgs(Keys.C Or Keys.Control))}
             Ui(Sub() Clipboard.SetDataObject("texto"))
             Assert.DoesNotContain("PIXMAP", AreaDeTransferencia())
             copiar()

@@ -95,10 +95,9 @@ Module Programa
     End Function
 
     ''' <summary>
-    ''' Hides the program to the tray, brings the test's screen up (or acts as given), presses Print Screen and waits until
-    ''' the press has been handled. Returns the capture file written, or Nothing.
+    ''' Hides the program to the tray, brings the test's screen up and presses Print Screen.
     ''' </summary>
-    Function Pressionar(Optional ByVal modo As Integer = 1, Optional ByVal ativar As Action = Nothing, Optional ByVal ativarTela As Boolean = True) As String
+    Function Pressionar(Optional ByVal modo As Integer = 1, Optional ByVal ativarTela As Boolean = True) As String
         Dim f As Form1 = Principal()
         Ui(Sub()
                CapturaDeTela.My.Settings.scChoice = modo
@@ -106,17 +105,21 @@ Module Programa
                f.WindowState = FormWindowState.Minimized
            End Sub)
         Esperar(Function() Not Ui(Function() f.Visible))
-        If ativar IsNot Nothing Then
-            ativar()
-        ElseIf ativarTela Then
-            Ui(Sub() tela.Activate())
-        End If
+        If ativarTela Then Ui(Sub() tela.Activate())
         Thread.Sleep(500)
+        Return TeclaPrint()
+    End Function
+
+    ''' <summary>
+    ''' Clears Destino, presses Print Screen and waits until WndProc has handled it (it shows
+    ''' cmdImprimir after every press). Returns the capture file written, or Nothing.
+    ''' </summary>
+    Function TeclaPrint() As String
         For Each anterior As String In Capturas()
             File.Delete(anterior)
         Next
         Xdotool("key Print")
-        Esperar(Function() Ui(Function() f.cmdImprimir.Available))
+        Esperar(Function() Ui(Function() Principal().cmdImprimir.Available))
         Return Capturas().SingleOrDefault()
     End Function
 
