@@ -328,7 +328,11 @@ Public Class Form1
                     Me.StartPosition = FormStartPosition.Manual
                     Me.MaximizeBox = True
                     Me.FormBorderStyle = FormBorderStyle.Sizable
+                    Me.MaximumSize = SystemInformation.MaxWindowTrackSize
 
+                    ' The window state that the window system reports is taken in first, so that the
+                    ' changes below start from the state the window is in.
+                    My.Application.DoEvents()
                     Me.WindowState = FormWindowState.Maximized
 
                     If configAlerta = "Não" Then
@@ -423,6 +427,7 @@ Public Class Form1
         Me.WindowState = FormWindowState.Normal
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
+        Me.MaximumSize = Size.Empty
         Me.Width = 720
         Me.Height = 57
         Me.MinhaImagem.Image = Nothing

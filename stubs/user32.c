@@ -2,8 +2,10 @@
    program's folder. RegisterHotKey grabs the Print Screen key (vk 44) on the root window with the
    modifiers given; while the grab holds, each press reaches the registering window as WM_HOTKEY
    (posted through Mono's _SWF_PostMessageAtom ClientMessage) with wParam = id. GetForegroundWindow
-   and GetWindowRect answer from X11: the focused top-level window (where it is hidden, the topmost
-   visible one) and its rectangle on the screen (the whole screen for window 0). */
+   and GetWindowRect answer from X11: the top-level window that held the focus when the last Print
+   Screen press arrived, while it is still visible, else the focused top-level window (where it is
+   hidden, the topmost visible one), and its rectangle on the screen (the whole screen for window
+   0). */
 #include <X11/Xlib.h>
 #include <X11/keysym.h>
 #include <pthread.h>
@@ -19,6 +21,7 @@ static HotKey hotkeys[MAX_HOTKEYS];
 static pthread_mutex_t lock = PTHREAD_MUTEX_INITIALIZER;
 static pthread_t thread;
 static int started;
+static volatile Window pressed; /* the focused top-level window at the last press */
 
 static unsigned int x_modifiers(int fsModifiers) {
     return (fsModifiers & 1 ? Mod1Mask : 0) | (fsModifiers & 2 ? ControlMask : 0) |
@@ -33,6 +36,21 @@ static void grab(Display *dpy, unsigned int mods, int on) {
         if (on) XGrabKey(dpy, key, mods | locks[i], DefaultRootWindow(dpy), True, GrabModeAsync, GrabModeAsync);
         else XUngrabKey(dpy, key, mods | locks[i], DefaultRootWindow(dpy));
     }
+}
+
+/* The top-level window (a child of the root) that holds the input focus, or 0. */
+static Window focused(Display *dpy) {
+    Window focus = 0, root, parent, *children;
+    unsigned int n;
+    int revert;
+    XGetInputFocus(dpy, &focus, &revert);
+    if (focus == PointerRoot || focus == DefaultRootWindow(dpy)) focus = 0;
+    while (focus && XQueryTree(dpy, focus, &root, &parent, &children, &n)) {
+        if (children) XFree(children);
+        if (parent == root) break;
+        focus = parent;
+    }
+    return focus;
 }
 
 static void post_hotkey(Display *dpy, HotKey *hk) {
@@ -65,6 +83,7 @@ static void *listen_keys(void *unused) {
             XNextEvent(dpy, &ev);
             if (ev.type != KeyPress) continue;
             unsigned int mods = ev.xkey.state & (ShiftMask | ControlMask | Mod1Mask | Mod4Mask);
+            pressed = focused(dpy);
             for (int i = 0; i < MAX_HOTKEYS; i++)
                 if (hotkeys[i].state == 2 && hotkeys[i].mods == mods) post_hotkey(dpy, &hotkeys[i]);
         }
@@ -117,21 +136,16 @@ static int viewable(Display *dpy, Window w) {
            attr.width > 1 && attr.height > 1;
 }
 
-/* The top-level window (a child of the root) that holds the input focus. Where that window is
-   hidden, the topmost visible one, as Windows hands the activation on; 0 where there is none. */
+/* The window that was focused at the last Print Screen press, while it is visible: the program's
+   own hidden window, which Mono maps for a moment, never becomes the foreground window, as on
+   Windows. Else the focused top-level window; where that is hidden, the topmost visible one, as
+   Windows hands the activation on; 0 where there is none. */
 void *GetForegroundWindow(void) {
     Display *dpy = XOpenDisplay(NULL);
-    Window focus = 0, root, parent, *children;
+    Window focus = pressed, root, parent, *children;
     unsigned int n;
-    int revert;
     if (!dpy) return 0;
-    XGetInputFocus(dpy, &focus, &revert);
-    if (focus == PointerRoot || focus == DefaultRootWindow(dpy)) focus = 0;
-    while (focus && XQueryTree(dpy, focus, &root, &parent, &children, &n)) {
-        if (children) XFree(children);
-        if (parent == root) break;
-        focus = parent;
-    }
+    if (!focus || !viewable(dpy, focus)) focus = focused(dpy);
     if (focus && !viewable(dpy, focus) && XQueryTree(dpy, DefaultRootWindow(dpy), &root, &parent, &children, &n)) {
         for (focus = 0; n > 0 && !focus; n--)
             if (viewable(dpy, children[n - 1])) focus = children[n - 1];

@@ -22,26 +22,39 @@ Public Class Captura
             Assert.Equal(Pasta & "\" & Path.GetFileName(arquivo).Substring(8), Ui(Function() f.lblArquivo.Text))
             Assert.Equal(imagem.Size, Ui(Function() f.MinhaImagem.Image.Size))
         End Using
+        ' The window grows to the capture, as far as the screen allows, at each capture again;
+        ' Nova captura (Ctrl+N) brings it back to the empty toolbar.
+        Dim tela As Size = Screen.PrimaryScreen.Bounds.Size
+        For vez As Integer = 1 To 2
+            Esperar(Function() NaTela(f).Width > tela.Width * 0.9 AndAlso NaTela(f).Height > tela.Height * 0.9)
+            Xdotool("windowactivate --sync " & Ui(Function() f.Handle.ToInt64()) & " key ctrl+n")
+            Esperar(Function() NaTela(f).Height < 60)
+            Ui(Sub()
+                   Assert.Null(f.MinhaImagem.Image)
+                   Assert.Equal("", f.lblArquivo.Text)
+                   Assert.False(f.cmdImprimir.Available)
+               End Sub)
+            Capturar(1)
+        Next
+        Esperar(Function() NaTela(f).Width > tela.Width * 0.9 AndAlso NaTela(f).Height > tela.Height * 0.9)
     End Sub
 
     ''' <summary>
-    ''' Here the program's window is up when the key is pressed: Mono maps a hidden form whose
-    ''' WindowState is set, so from the tray the program would take the focus for itself.
+    ''' From the tray, with another window focused by a click. Under Mono the program's own window
+    ''' shows for a moment at the press (see README): it is brought back to the toolbar first, and
+    ''' the other window stands away from it.
     ''' </summary>
     <Fact>
     Sub TelaAtivaGravaAJanelaEmFoco()
         Dim f As Form1 = Principal()
-        Dim area As New Rectangle(100, 80, 320, 200)
+        Dim area As New Rectangle(40, 560, 320, 200)
         Dim janela As Form = Ui(Function() New Form With {.FormBorderStyle = FormBorderStyle.None, .StartPosition = FormStartPosition.Manual, .Bounds = area, .BackgroundImage = Desenho.Clone(area, Desenho.PixelFormat)})
         Ui(Sub()
-               CapturaDeTela.My.Settings.scChoice = 2
-               f.RestoreToolStripMenuItem.PerformClick()
-               f.cmdImprimir.Visible = False
+               f.ToolStripButton7.PerformClick()
                janela.Show()
            End Sub)
-        Xdotool("mousemove 200 150 click 1")
         Dim antes As Date = Now
-        Dim arquivo As String = TeclaPrint()
+        Dim arquivo As String = Pressionar(2, ativarTela:=False, focar:=Sub() Xdotool("mousemove 200 660 click 1"))
         Ui(Sub() janela.Close())
         Assert.NotNull(arquivo)
         NomeDoMomento(arquivo, antes, Function(d) Replace(d.Replace("/", "-"), ":", "."))

@@ -157,18 +157,4 @@ Public Class Destaque
                Assert.Equal({"", "0", "0"}, {f.lblOutraImagem.Text, f.lblPosicaoX.Text, f.lblPosicaoY.Text})
            End Sub)
     End Sub
-
-    <Fact>
-    Sub NovaCapturaVoltaABarraVazia()
-        Dim f As Form1 = Principal()
-        Capturar(1)
-        Evento(f, "OnKeyDown", New KeyEventArgs(Keys.N Or Keys.Control))
-        Ui(Sub()
-               Assert.Null(f.MinhaImagem.Image)
-               Assert.Equal("", f.lblArquivo.Text)
-               Assert.False(f.cmdImprimir.Available)
-               Assert.Equal(720, f.Width)
-               Assert.True(f.Height < 100)
-           End Sub)
-    End Sub
 End Class

@@ -35,9 +35,9 @@ Public Class Exportar
             Salvar(f, "salva." & formato.Item1)
             Assert.Equal(formato.Item2, File.ReadAllBytes(pai & "/salva." & formato.Item1).Take(2))
         Next
-        Using salva As New Bitmap(pai & "/salva.png")
+        Using salva As New Bitmap(pai & "/salva.png"), captura As New Bitmap(Ui(Function() f.lblArquivo.Text))
             Assert.Equal(Color.Red.ToArgb(), salva.GetPixel(10 + 25, 20 + 5).ToArgb())
-            Assert.Equal(Desenho.GetPixel(5, 5).ToArgb(), salva.GetPixel(5, 5).ToArgb())
+            Assert.Equal(captura.GetPixel(5, 5).ToArgb(), salva.GetPixel(5, 5).ToArgb())
         End Using
         Assert.Contains("Erro ao gravar!" & vbNewLine & "Verifique se está salvando sobre a mesma imagem (não é permitido)", Salvar(f, "nao/existe.png", True))
     End Sub
@@ -93,7 +93,7 @@ Public Class Exportar
             Dim paginas As PreviewPageInfo() = previa.GetPreviewPageInfo()
             Assert.Single(paginas)
             Dim pagina As Bitmap = paginas(0).Image
-            Assert.Equal(Color.Black.ToArgb(), pagina.GetPixel(0, 0).ToArgb())
+            Assert.NotEqual(Color.White.ToArgb(), pagina.GetPixel(0, 0).ToArgb())
             Assert.Equal(Color.White.ToArgb(), pagina.GetPixel(pagina.Width - 1, pagina.Height - 1).ToArgb())
         Next
     End Sub

@@ -95,9 +95,10 @@ Module Programa
     End Function
 
     ''' <summary>
-    ''' Hides the program to the tray, brings the test's screen up and presses Print Screen.
+    ''' Hides the program to the tray, brings the test's screen up (or does what focar does) and
+    ''' presses Print Screen.
     ''' </summary>
-    Function Pressionar(Optional ByVal modo As Integer = 1, Optional ByVal ativarTela As Boolean = True) As String
+    Function Pressionar(Optional ByVal modo As Integer = 1, Optional ByVal ativarTela As Boolean = True, Optional ByVal focar As Action = Nothing) As String
         Dim f As Form1 = Principal()
         Ui(Sub()
                CapturaDeTela.My.Settings.scChoice = modo
@@ -106,6 +107,7 @@ Module Programa
            End Sub)
         Esperar(Function() Not Ui(Function() f.Visible))
         If ativarTela Then Ui(Sub() tela.Activate())
+        If focar IsNot Nothing Then focar()
         Thread.Sleep(500)
         Return TeclaPrint()
     End Function
@@ -210,9 +212,19 @@ Module Programa
         Return iguais >= todos * 0.9
     End Function
 
+    Function Saida(ByVal programa As String, ByVal args As String) As String
+        Dim processo As Process = Process.Start(New ProcessStartInfo(programa, args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Return processo.StandardOutput.ReadToEnd()
+    End Function
+
     ''' <summary>The formats that the clipboard offers to other programs.</summary>
     Function AreaDeTransferencia() As String
-        Dim xclip As Process = Process.Start(New ProcessStartInfo("xclip", "-selection clipboard -t TARGETS -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Return xclip.StandardOutput.ReadToEnd()
+        Return Saida("xclip", "-selection clipboard -t TARGETS -o")
+    End Function
+
+    ''' <summary>The size of the form's window as the window manager shows it.</summary>
+    Function NaTela(ByVal f As Form) As Size
+        Dim xwininfo As String = Saida("xwininfo", "-id " & Ui(Function() f.Handle.ToInt64()))
+        Return New Size(CInt(Text.RegularExpressions.Regex.Match(xwininfo, "Width: (\d+)").Groups(1).Value), CInt(Text.RegularExpressions.Regex.Match(xwininfo, "Height: (\d+)").Groups(1).Value))
     End Function
 End Module
