@@ -25,8 +25,12 @@ Public Class Captura
         ' The window grows to the capture, as far as the screen allows, at each capture again;
         ' Nova captura (Ctrl+N) brings it back to the empty toolbar.
         Dim tela As Size = Screen.PrimaryScreen.Bounds.Size
+        Dim grande As Func(Of Boolean) = Function()
+                                             Dim janela As Size = NaTela(f)
+                                             Return janela.Width > tela.Width * 0.9 AndAlso janela.Height > tela.Height * 0.9
+                                         End Function
         For vez As Integer = 1 To 2
-            Esperar(Function() NaTela(f).Width > tela.Width * 0.9 AndAlso NaTela(f).Height > tela.Height * 0.9)
+            Esperar(grande)
             Xdotool("windowactivate --sync " & Ui(Function() f.Handle.ToInt64()) & " key ctrl+n")
             Esperar(Function() NaTela(f).Height < 60)
             Ui(Sub()
@@ -36,7 +40,7 @@ Public Class Captura
                End Sub)
             Capturar(1)
         Next
-        Esperar(Function() NaTela(f).Width > tela.Width * 0.9 AndAlso NaTela(f).Height > tela.Height * 0.9)
+        Esperar(grande)
     End Sub
 
     ''' <summary>
@@ -54,7 +58,7 @@ Public Class Captura
                janela.Show()
            End Sub)
         Dim antes As Date = Now
-        Dim arquivo As String = Pressionar(2, ativarTela:=False, focar:=Sub() Xdotool("mousemove 200 660 click 1"))
+        Dim arquivo As String = Pressionar(2, focar:=Sub() Xdotool("mousemove 200 660 click 1"))
         Ui(Sub() janela.Close())
         Assert.NotNull(arquivo)
         NomeDoMomento(arquivo, antes, Function(d) Replace(d.Replace("/", "-"), ":", "."))

@@ -95,8 +95,8 @@ Module Programa
     End Function
 
     ''' <summary>
-    ''' Hides the program to the tray, brings the test's screen up (or does what focar does) and
-    ''' presses Print Screen.
+    ''' Hides the program to the tray, brings the test's screen up (or, where focar is given, does
+    ''' that instead) and presses Print Screen.
     ''' </summary>
     Function Pressionar(Optional ByVal modo As Integer = 1, Optional ByVal ativarTela As Boolean = True, Optional ByVal focar As Action = Nothing) As String
         Dim f As Form1 = Principal()
@@ -106,8 +106,11 @@ Module Programa
                f.WindowState = FormWindowState.Minimized
            End Sub)
         Esperar(Function() Not Ui(Function() f.Visible))
-        If ativarTela Then Ui(Sub() tela.Activate())
-        If focar IsNot Nothing Then focar()
+        If focar IsNot Nothing Then
+            focar()
+        ElseIf ativarTela Then
+            Ui(Sub() tela.Activate())
+        End If
         Thread.Sleep(500)
         Return TeclaPrint()
     End Function
