@@ -216,6 +216,7 @@ Public Class Form1
       ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
 
         Me.ignoreClose = False
+        Me.ni1.Visible = False
         Application.Exit()
     End Sub
 

@@ -14,6 +14,7 @@ Public Class Inicio
         Dim f As Form1 = Principal()
         Ui(Sub() f.ExitToolStripMenuItem.PerformClick())
         Esperar(Function() f.IsDisposed)
+        Assert.False(f.ni1.Visible, "Sair leaves the tray icon to the finalizer, where under Mono the end can hang")
         SaveSetting(Produto, "Configuracoes", "TelaInteira", False)
         SaveSetting(Produto, "Configuracoes", "TelaAtiva", True)
         SaveSetting(Produto, "Configuracoes", "Abrir", False)
