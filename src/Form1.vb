@@ -345,6 +345,9 @@ Public Class Form1
                     End If
 
 
+                    ' The window system's answers to the state changes above are taken in first, so
+                    ' that they do not undo the size set below.
+                    My.Application.DoEvents()
                     ' Sizes the window to the capture plus room for toolbar and borders. For
                     ' example, a 1920x1080 capture gives a window of 1970x1180.
                     Dim imagemPesar As Bitmap = New Bitmap(nomeAqcaptura)

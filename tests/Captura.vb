@@ -22,16 +22,16 @@ Public Class Captura
             Assert.Equal(Pasta & "\" & Path.GetFileName(arquivo).Substring(8), Ui(Function() f.lblArquivo.Text))
             Assert.Equal(imagem.Size, Ui(Function() f.MinhaImagem.Image.Size))
         End Using
-        ' The window grows to the capture, as far as the screen allows, at each capture again;
-        ' Nova captura (Ctrl+N) brings it back to the empty toolbar.
+        ' The window grows to the capture, as far as the screen allows, and comes up active, at each
+        ' capture again; Nova captura (Ctrl+N, typed into it) brings it back to the empty toolbar.
         Dim tela As Size = Screen.PrimaryScreen.Bounds.Size
         Dim grande As Func(Of Boolean) = Function()
                                              Dim janela As Size = NaTela(f)
-                                             Return janela.Width > tela.Width * 0.9 AndAlso janela.Height > tela.Height * 0.9
+                                             Return janela.Width > tela.Width * 0.9 AndAlso janela.Height > tela.Height * 0.9 AndAlso Ui(Function() Form.ActiveForm Is f)
                                          End Function
         For vez As Integer = 1 To 2
             Esperar(grande)
-            Xdotool("windowactivate --sync " & Ui(Function() f.Handle.ToInt64()) & " key ctrl+n")
+            Xdotool("key ctrl+n")
             Esperar(Function() NaTela(f).Height < 60)
             Ui(Sub()
                    Assert.Null(f.MinhaImagem.Image)
