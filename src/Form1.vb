@@ -269,6 +269,12 @@ Public Class Form1
             ' form through Form1_Resize, so the window does not appear in its own capture.
             Call Me.ToolStripButton7.PerformClick()
             Me.WindowState = FormWindowState.Minimized
+            ' The window system answers the minimize later. Its answers are taken in until the form
+            ' is hidden, for at most a second, so that none of them undoes the changes below.
+            Dim espera As Date = Now.AddSeconds(1)
+            Do While Me.Visible And Now < espera
+                My.Application.DoEvents()
+            Loop
 
             Select Case My.Settings.scChoice
                 Case 1
@@ -334,6 +340,10 @@ Public Class Form1
                     ' The window state that the window system reports is taken in first, so that the
                     ' changes below start from the state the window is in.
                     My.Application.DoEvents()
+                    ' Under Mono the style changes above drop the minimized state from what the window
+                    ' system reports, so a window that is to come up is shown first; otherwise the
+                    ' window system's answer to the maximize can still report it minimized and hide it.
+                    If configAlerta = "Não" Then Me.Show()
                     Me.WindowState = FormWindowState.Maximized
 
                     If configAlerta = "Não" Then
