@@ -268,10 +268,16 @@ Public Class Form1
             ' Clears any previous capture, overlay and drawing first. Minimizing next hides the
             ' form through Form1_Resize, so the window does not appear in its own capture.
             Call Me.ToolStripButton7.PerformClick()
+            ' The window system answers the reset and the minimize later. A shown form takes in the
+            ' answers to the reset first: under Mono a size that comes once it is minimized is lost.
+            Dim espera As Date = Now.AddSeconds(0.2)
+            Do While Me.Visible And Now < espera
+                My.Application.DoEvents()
+            Loop
             Me.WindowState = FormWindowState.Minimized
-            ' The window system answers the minimize later. Its answers are taken in until the form
-            ' is hidden, for at most a second, so that none of them undoes the changes below.
-            Dim espera As Date = Now.AddSeconds(1)
+            ' The answers to the minimize are then taken in until the form is hidden, for at most
+            ' a second, so that none of them undoes the changes below.
+            espera = Now.AddSeconds(1)
             Do While Me.Visible And Now < espera
                 My.Application.DoEvents()
             Loop
