@@ -249,6 +249,14 @@ Public Class Form1
     End Sub
 
 
+    ' Takes in the window system's answers while the form is shown, for at most the given seconds.
+    Private Sub ReceberRespostas(ByVal segundos As Double)
+        Dim espera As Date = Now.AddSeconds(segundos)
+        Do While Me.Visible And Now < espera
+            My.Application.DoEvents()
+        Loop
+    End Sub
+
     ''' <summary>
     ''' Each Print Screen press arrives here as WM_HOTKEY. My.Settings.scChoice picks the capture
     ''' mode. A PNG is written to the "Destino" folder, and the file is then shown, opened in Paint
@@ -270,17 +278,11 @@ Public Class Form1
             Call Me.ToolStripButton7.PerformClick()
             ' The window system answers the reset and the minimize later. A shown form takes in the
             ' answers to the reset first: under Mono a size that comes once it is minimized is lost.
-            Dim espera As Date = Now.AddSeconds(0.2)
-            Do While Me.Visible And Now < espera
-                My.Application.DoEvents()
-            Loop
+            Me.ReceberRespostas(0.2)
             Me.WindowState = FormWindowState.Minimized
             ' The answers to the minimize are then taken in until the form is hidden, for at most
             ' a second, so that none of them undoes the changes below.
-            espera = Now.AddSeconds(1)
-            Do While Me.Visible And Now < espera
-                My.Application.DoEvents()
-            Loop
+            Me.ReceberRespostas(1)
 
             Select Case My.Settings.scChoice
                 Case 1
