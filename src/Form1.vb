@@ -129,7 +129,7 @@ Public Class Form1
         Me.rb1.Checked = GetSetting(Application.ProductName, "Configuracoes", "TelaInteira", True)
         Me.rb2.Checked = GetSetting(Application.ProductName, "Configuracoes", "TelaAtiva", False)
         Me.rb3.Checked = GetSetting(Application.ProductName, "Configuracoes", "TelaSelecionada", False)
-        Me.CheckBox1.Checked = GetSetting(Application.ProductName, "Configuracoes", "Abrir", True)
+        Me.CheckBox1.Checked = CBool(GetSetting(Application.ProductName, "Configuracoes", "Abrir", True)) Or CBool(GetSetting(Application.ProductName, "Configuracoes", "Editor", False))
         Me.VisualizarEmTela.Checked = GetSetting(Application.ProductName, "Configuracoes", "Abrir", True)
         Me.ExibirComEditorPadrao.Checked = GetSetting(Application.ProductName, "Configuracoes", "Editor", False)
 
@@ -222,6 +222,7 @@ Public Class Form1
 
     Private Sub RunToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RunToolStripMenuItem.Click
         My.Application.DoEvents()
+        If Me.regShell IsNot Nothing Then Me.regShell.Close()
         If Me.RunToolStripMenuItem.Checked = False Then
             Me.RunToolStripMenuItem.Checked = True
             ' The key is opened writable on each click. regKey must already refer to a registry
@@ -292,14 +293,18 @@ Public Class Form1
                     ' same path.
                     nomeAqcaptura = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
                     If System.IO.File.Exists(caminhoSom) Then Me.Tocar(caminhoSom)
-                    sc.CaptureScreen.Save(nomeAqcaptura, Imaging.ImageFormat.Png)
+                    Using captura As Image = sc.CaptureScreen
+                        captura.Save(nomeAqcaptura, Imaging.ImageFormat.Png)
+                    End Using
 
                 Case 2
                     ' This mode names files differently from modes 1 and 3: "/" becomes "-", ":"
                     ' becomes "." and spaces are kept.
                     nomeAqcaptura = destino & "\imagem" & Replace(Now.ToString.Replace("/", "-"), ":", ".") & ".png"
                     If System.IO.File.Exists(caminhoSom) Then Me.Tocar(caminhoSom)
-                    sc.captureActiveWindow.Save(nomeAqcaptura, Imaging.ImageFormat.Png)
+                    Using captura As Image = sc.captureActiveWindow
+                        captura.Save(nomeAqcaptura, Imaging.ImageFormat.Png)
+                    End Using
 
                 Case 3
                     ' Region capture takes two presses. The first press opens Form2 so the user
@@ -311,7 +316,9 @@ Public Class Form1
                     Else
                         If (Form2.regionDrawn = True) Then
                             nomeAqcaptura = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
-                            sc.CaptureDeskTopRectangle(Form2.boundsRect).Save(nomeAqcaptura, Imaging.ImageFormat.Png)
+                            Using captura As Image = sc.CaptureDeskTopRectangle(Form2.boundsRect)
+                                captura.Save(nomeAqcaptura, Imaging.ImageFormat.Png)
+                            End Using
                             ' In this mode the sound plays after the save. In modes 1 and 2 it
                             ' plays before.
                             If System.IO.File.Exists(caminhoSom) Then Me.Tocar(caminhoSom)
@@ -371,6 +378,7 @@ Public Class Form1
                     Dim imagemPesar As Bitmap = New Bitmap(nomeAqcaptura)
                     Me.Height = imagemPesar.Height + 100
                     Me.Width = imagemPesar.Width + 50
+                    imagemPesar.Dispose()
                 End If
             End If
             ' Print is offered after every hotkey press, even when no file was written.
@@ -425,13 +433,15 @@ Public Class Form1
             If strFolder <> "" Then
                 ' A subfolder named after the product is always appended. Choosing C:\Pics makes
                 ' captures go to C:\Pics\<ProductName>. If the dialog is cancelled or returns an
-                ' empty path, the setting is left unchanged.
+                ' empty path, or the subfolder cannot be made, the setting is left unchanged.
                 destino = strFolder & "\" & Application.ProductName
                 If Not IO.Directory.Exists(destino) Then
                     IO.Directory.CreateDirectory(destino)
                 End If
-                Me.ToolStripTextBox1.Text = destino
-                SaveSetting(Application.ProductName, "Configuracoes", "Destino", destino)
+                If IO.Directory.Exists(destino) Then
+                    Me.ToolStripTextBox1.Text = destino
+                    SaveSetting(Application.ProductName, "Configuracoes", "Destino", destino)
+                End If
             End If
 
         End If
@@ -736,6 +746,8 @@ Public Class Form1
                         g.DrawImage(imagemMarca, New Point(posX, posY))
                         g.Dispose()
                         g = Nothing
+                        mascara.Dispose()
+                        imagemMarca.Dispose()
 
                         Me.MinhaImagem.Image = mixImagem
                     End If
@@ -782,6 +794,8 @@ Public Class Form1
                         g.DrawImage(imagemMarca, New Point(posX, posY))
                         g.Dispose()
                         g = Nothing
+                        mascara.Dispose()
+                        imagemMarca.Dispose()
 
                         Me.MinhaImagem.Image = mixImagem
                     End If
@@ -835,6 +849,7 @@ Public Class Form1
 
         Finally
             fnt.Dispose()
+            gs.Dispose()
         End Try
 
     End Sub
@@ -848,7 +863,7 @@ Public Class Form1
         If VisualizarEmTela.Checked Then
             VisualizarEmTela.CheckState = CheckState.Unchecked
             ExibirComEditorPadrao.CheckState = CheckState.Checked
-            Me.CheckBox1.Checked = False
+            Me.CheckBox1.Checked = True
             SaveSetting(Application.ProductName, "Configuracoes", "Abrir", False)
             SaveSetting(Application.ProductName, "Configuracoes", "Editor", True)
         Else
@@ -864,7 +879,7 @@ Public Class Form1
         If ExibirComEditorPadrao.Checked Then
             ExibirComEditorPadrao.CheckState = CheckState.Unchecked
             VisualizarEmTela.CheckState = CheckState.Checked
-            Me.CheckBox1.Checked = False
+            Me.CheckBox1.Checked = True
             SaveSetting(Application.ProductName, "Configuracoes", "Editor", False)
             SaveSetting(Application.ProductName, "Configuracoes", "Abrir", True)
         Else
@@ -942,6 +957,8 @@ Public Class Form1
                         g.DrawImage(imagemMarca, New Point(posX, posY))
                         g.Dispose()
                         g = Nothing
+                        mascara.Dispose()
+                        imagemMarca.Dispose()
 
                         Me.MinhaImagem.Image = mixImagem
                     End If
@@ -1005,6 +1022,8 @@ Public Class Form1
                     g.DrawImage(imagemMarca, New Point(posX, posY))
                     g.Dispose()
                     g = Nothing
+                    mascara.Dispose()
+                    imagemMarca.Dispose()
 
                     Me.MinhaImagem.Image = mixImagem
                 End If
@@ -1085,7 +1104,7 @@ Public Class Form1
     End Sub
 
     Private Sub ZoomToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomToolStripMenuItem1.Click
-        PictureBox1.SizeMode = PictureBoxSizeMode.AutoSize
+        PictureBox1.SizeMode = PictureBoxSizeMode.Zoom
         ' "/" produces a Double that is rounded on assignment to Integer. For example, 75 / 2 =
         ' 37.5 becomes 38.
         PictureBox1.Width = PictureBox1.Width / 2

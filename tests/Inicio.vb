@@ -23,7 +23,7 @@ Public Class Inicio
         Ui(Sub()
                Assert.True(f.rb2.Checked AndAlso f.ToolStripButton2.Checked AndAlso Not f.ToolStripButton1.Checked)
                Assert.Equal(2, CapturaDeTela.My.Settings.scChoice)
-               Assert.True(f.ExibirComEditorPadrao.Checked AndAlso Not f.VisualizarEmTela.Checked AndAlso Not f.CheckBox1.Checked)
+               Assert.True(f.ExibirComEditorPadrao.Checked AndAlso Not f.VisualizarEmTela.Checked AndAlso f.CheckBox1.Checked)
                f.ToolStripButton1.PerformClick()
                f.VisualizarEmTela.PerformClick()
            End Sub)
@@ -67,6 +67,7 @@ Public Class Inicio
             Ui(Sub() item.PerformClick())
             Dim visualizar As Boolean = Ui(Function() f.VisualizarEmTela.Checked)
             Assert.NotEqual(visualizar, Ui(Function() f.ExibirComEditorPadrao.Checked))
+            Assert.True(Ui(Function() f.CheckBox1.Checked), "either choice opens the capture")
             Assert.Equal(visualizar, CBool(GetSetting(Produto, "Configuracoes", "Abrir")))
             Assert.Equal(Not visualizar, CBool(GetSetting(Produto, "Configuracoes", "Editor")))
         Next
