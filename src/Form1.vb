@@ -683,8 +683,8 @@ Public Class Form1
     Private Sub LimparImagem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LimparImagem.Click
         Me.MinhaImagem.Image = Nothing
         ' Strokes exist only in memory, so reloading the saved capture from lblArquivo.Text
-        ' restores the unmarked image.
-        Me.MinhaImagem.Load(lblArquivo.Text)
+        ' restores the unmarked image. Without a capture there is nothing to reload.
+        If lblArquivo.Text <> "" Then Me.MinhaImagem.Load(lblArquivo.Text)
     End Sub
 
     ''' <summary>

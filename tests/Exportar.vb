@@ -135,6 +135,7 @@ Public Class Exportar
                                                   f.cmdImprimir.PerformClick()
                                                   f.AnexarAoEmailToolStripMenuItem.PerformClick()
                                                   f.AnexarAoCorpoDoEmailToolStripMenuItem.PerformClick()
+                                                  f.LimparImagem.PerformClick()
                                               End Sub))
         Assert.All(dialogos, Sub(d) Assert.Null(d()))
         Assert.Equal("", saida)
