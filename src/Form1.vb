@@ -129,9 +129,9 @@ Public Class Form1
         Me.rb1.Checked = GetSetting(Application.ProductName, "Configuracoes", "TelaInteira", True)
         Me.rb2.Checked = GetSetting(Application.ProductName, "Configuracoes", "TelaAtiva", False)
         Me.rb3.Checked = GetSetting(Application.ProductName, "Configuracoes", "TelaSelecionada", False)
-        Me.CheckBox1.Checked = CBool(GetSetting(Application.ProductName, "Configuracoes", "Abrir", True)) Or CBool(GetSetting(Application.ProductName, "Configuracoes", "Editor", False))
         Me.VisualizarEmTela.Checked = GetSetting(Application.ProductName, "Configuracoes", "Abrir", True)
         Me.ExibirComEditorPadrao.Checked = GetSetting(Application.ProductName, "Configuracoes", "Editor", False)
+        Me.CheckBox1.Checked = Me.VisualizarEmTela.Checked Or Me.ExibirComEditorPadrao.Checked
 
         Me.MinhaImagem.Cursor = New Cursor(My.Resources.lapisazul.GetHicon())
         Me.ToolStripButton8.Image = My.Resources.ResourceManager.GetObject("lapisazul")
