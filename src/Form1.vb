@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Media
 Imports Microsoft.Office.Interop
-Imports Configuration
+Imports System.Configuration
 Imports System.Drawing.Printing
 
 
