@@ -1170,7 +1170,7 @@ Public Class Form1
     ''' Callers play a file only after File.Exists has confirmed it.
     ''' </summary>
     Private Sub Tocar(ByVal Arquivo As String)
-        Dim MeuArquivo As New AudioFile(Arquivo)
+        Dim MeuArquivo As New SoundPlayer(Arquivo)
         MeuArquivo.Play()
     End Sub
 
