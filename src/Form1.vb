@@ -16,7 +16,7 @@ Public Class Form1
     ''' progress.
     ''' </summary>
     Private _Previous As Point?
-    Dim SelectionBoxObj As Rectangulo
+    Dim SelectionBoxObj As Rectangle
     Dim IsMouseDown As Boolean
     Public SelectedObjPoint As Point
     Dim pen1 As Pen
