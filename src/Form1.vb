@@ -113,10 +113,10 @@ Public Class Form1
         ' which means the registry values override what was read on the two lines above.
         loading = False
 
-        ' Registers hotkey id 0 with no modifiers for virtual-key 44 (VK_SNAPSHOT, Print Screen).
+        ' Registers hotkey id 0 with no modifiers for the Print Screen key (VK_SNAPSHOT).
         ' The id must stay 0 to match both UnregisterHotKey calls in Form1_FormClosing. The hotkey
         ' belongs to this window handle, and WndProc receives it as WM_HOTKEY.
-        RegisterHotKey(Me.Handle, 0, 0, 44)
+        RegisterHotKey(Me.Handle, 0, 0, Keys.PrintScreen)
 
         Me.regShell = Me.regKey.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", False)
 
