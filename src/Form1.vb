@@ -266,13 +266,13 @@ Public Class Form1
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         If m.Msg = WM_HOTKEY Then
             Dim destino As String
-            Dim nomeAqcaptura As String = ""
+            Dim nomeArquivoCaptura As String = ""
             Dim configAlerta As String
             Dim caminhoSom As String
 
 
             caminhoSom = GetSetting(Application.ProductName, "Configuracoes", "Toque", "")
-            nomeAqcaptura = ""
+            nomeArquivoCaptura = ""
             destino = GetSetting(Application.ProductName, "Configuracoes", "Destino", Application.StartupPath)
             ' Clears any previous capture, overlay and drawing first. Minimizing next hides the
             ' form through Form1_Resize, so the window does not appear in its own capture.
@@ -291,33 +291,33 @@ Public Class Form1
                     ' removed and spaces turned into "_", so a time of 14:30:05 gives "143005".
                     ' The resolution is one second, so two captures in the same second get the
                     ' same path.
-                    nomeAqcaptura = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
+                    nomeArquivoCaptura = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
                     If System.IO.File.Exists(caminhoSom) Then Me.Tocar(caminhoSom)
                     Using captura As Image = sc.CaptureScreen
-                        captura.Save(nomeAqcaptura, Imaging.ImageFormat.Png)
+                        captura.Save(nomeArquivoCaptura, Imaging.ImageFormat.Png)
                     End Using
 
                 Case 2
                     ' This mode names files differently from modes 1 and 3: "/" becomes "-", ":"
                     ' becomes "." and spaces are kept.
-                    nomeAqcaptura = destino & "\imagem" & Replace(Now.ToString.Replace("/", "-"), ":", ".") & ".png"
+                    nomeArquivoCaptura = destino & "\imagem" & Replace(Now.ToString.Replace("/", "-"), ":", ".") & ".png"
                     If System.IO.File.Exists(caminhoSom) Then Me.Tocar(caminhoSom)
                     Using captura As Image = sc.captureActiveWindow
-                        captura.Save(nomeAqcaptura, Imaging.ImageFormat.Png)
+                        captura.Save(nomeArquivoCaptura, Imaging.ImageFormat.Png)
                     End Using
 
                 Case 3
                     ' Region capture takes two presses. The first press opens Form2 so the user
                     ' can draw a rectangle. A second press, once Form2.regionDrawn is True,
                     ' captures Form2.boundsRect and closes Form2. If no region is drawn yet,
-                    ' nothing is saved and nomeAqcaptura stays "".
+                    ' nothing is saved and nomeArquivoCaptura stays "".
                     If My.Application.OpenForms.Item("Form2") Is Nothing Then
                         Form2.Show()
                     Else
                         If (Form2.regionDrawn = True) Then
-                            nomeAqcaptura = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
+                            nomeArquivoCaptura = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
                             Using captura As Image = sc.CaptureDeskTopRectangle(Form2.boundsRect)
-                                captura.Save(nomeAqcaptura, Imaging.ImageFormat.Png)
+                                captura.Save(nomeArquivoCaptura, Imaging.ImageFormat.Png)
                             End Using
                             ' In this mode the sound plays after the save. In modes 1 and 2 it
                             ' plays before.
@@ -332,21 +332,21 @@ Public Class Form1
             configAlerta = GetSetting(Application.ProductName, "Configuracoes", "Memoria", "Não")
             ' Nothing more is done unless a file was actually written this time and CheckBox1 is
             ' checked.
-            If nomeAqcaptura <> "" And Me.CheckBox1.Checked Then
+            If nomeArquivoCaptura <> "" And Me.CheckBox1.Checked Then
                 Dim abrir As Boolean = GetSetting(Application.ProductName, "Configuracoes", "Abrir", True)
                 Dim editor As Boolean = GetSetting(Application.ProductName, "Configuracoes", "Editor", False)
 
                 If (editor) Then
                     ' The path is wrapped in quotes so folders with spaces reach Paint as one
                     ' argument. The form is then reset, because the image is edited outside.
-                    System.Diagnostics.Process.Start("mspaint.exe", """" & nomeAqcaptura & """")
+                    System.Diagnostics.Process.Start("mspaint.exe", """" & nomeArquivoCaptura & """")
                     Me.ToolStripButton7.PerformClick()
                 Else
-                    lblArquivo.Text = nomeAqcaptura
+                    lblArquivo.Text = nomeArquivoCaptura
                     ' MinhaImagem is loaded from the saved file, and lblArquivo keeps that path.
                     ' The file on disk stays the clean original, and LimparImagem_Click reloads it
                     ' to discard strokes.
-                    Me.MinhaImagem.Load(nomeAqcaptura)
+                    Me.MinhaImagem.Load(nomeArquivoCaptura)
                     Me.StartPosition = FormStartPosition.Manual
                     Me.MaximizeBox = True
                     Me.FormBorderStyle = FormBorderStyle.Sizable
@@ -375,7 +375,7 @@ Public Class Form1
                     My.Application.DoEvents()
                     ' Sizes the window to the capture plus room for toolbar and borders. For
                     ' example, a 1920x1080 capture gives a window of 1970x1180.
-                    Dim imagemPesar As Bitmap = New Bitmap(nomeAqcaptura)
+                    Dim imagemPesar As Bitmap = New Bitmap(nomeArquivoCaptura)
                     Me.Height = imagemPesar.Height + 100
                     Me.Width = imagemPesar.Width + 50
                     imagemPesar.Dispose()
@@ -516,7 +516,7 @@ Public Class Form1
         ' "Espessura" (default 7) is the mark size in pixels. A "Tipo" of 1 draws squares, and any
         ' other value draws circles. Both are read on every move, so changes from the settings
         ' dialog apply to the next stroke.
-        Dim expessura As Integer = GetSetting(Application.ProductName, "Configuracoes", "Espessura", 7)
+        Dim espessura As Integer = GetSetting(Application.ProductName, "Configuracoes", "Espessura", 7)
         Dim tipo As Integer = GetSetting(Application.ProductName, "Configuracoes", "Tipo", 0)
 
         If PintarAzul.Checked Then
@@ -543,9 +543,9 @@ Public Class Form1
                             ' through like a highlighter. Black (case 5) is drawn opaque.
                             Using br As New SolidBrush(Color.FromArgb(128, Color.Red))
                                 If tipo = 1 Then
-                                    g.FillRectangle(br, x - 1, y - 1, expessura, expessura)
+                                    g.FillRectangle(br, x - 1, y - 1, espessura, espessura)
                                 Else
-                                    g.FillEllipse(br, x, y, expessura, expessura)
+                                    g.FillEllipse(br, x, y, espessura, espessura)
 
                                 End If
                             End Using
@@ -554,9 +554,9 @@ Public Class Form1
                         Using g As Graphics = Graphics.FromImage(MinhaImagem.Image)
                             Using br As New SolidBrush(Color.FromArgb(128, Color.Yellow))
                                 If tipo = 1 Then
-                                    g.FillRectangle(br, x - 1, y - 1, expessura, expessura)
+                                    g.FillRectangle(br, x - 1, y - 1, espessura, espessura)
                                 Else
-                                    g.FillEllipse(br, x, y, expessura, expessura)
+                                    g.FillEllipse(br, x, y, espessura, espessura)
                                 End If
                             End Using
                         End Using
@@ -564,9 +564,9 @@ Public Class Form1
                         Using g As Graphics = Graphics.FromImage(MinhaImagem.Image)
                             Using br As New SolidBrush(Color.FromArgb(128, Color.LawnGreen))
                                 If tipo = 1 Then
-                                    g.FillRectangle(br, x - 1, y - 1, expessura, expessura)
+                                    g.FillRectangle(br, x - 1, y - 1, espessura, espessura)
                                 Else
-                                    g.FillEllipse(br, x, y, expessura, expessura)
+                                    g.FillEllipse(br, x, y, espessura, espessura)
 
                                 End If
                             End Using
@@ -575,9 +575,9 @@ Public Class Form1
                         Using g As Graphics = Graphics.FromImage(MinhaImagem.Image)
                             Using br As New SolidBrush(Color.FromArgb(128, Color.Blue))
                                 If tipo = 1 Then
-                                    g.FillRectangle(br, x - 1, y - 1, expessura, expessura)
+                                    g.FillRectangle(br, x - 1, y - 1, espessura, espessura)
                                 Else
-                                    g.FillEllipse(br, x, y, expessura, expessura)
+                                    g.FillEllipse(br, x, y, espessura, espessura)
                                 End If
 
                             End Using
@@ -586,9 +586,9 @@ Public Class Form1
                         Using g As Graphics = Graphics.FromImage(MinhaImagem.Image)
 
                             If tipo = 1 Then
-                                g.FillRectangle(Brushes.Black, x - 1, y - 1, expessura, expessura)
+                                g.FillRectangle(Brushes.Black, x - 1, y - 1, espessura, espessura)
                             Else
-                                g.FillEllipse(Brushes.Black, x, y, expessura, expessura)
+                                g.FillEllipse(Brushes.Black, x, y, espessura, espessura)
 
                             End If
                         End Using
@@ -596,10 +596,10 @@ Public Class Form1
                         Using g As Graphics = Graphics.FromImage(MinhaImagem.Image)
                             Using br As New SolidBrush(Color.FromArgb(128, Color.Yellow))
                                 If tipo = 1 Then
-                                    g.FillRectangle(br, x - 1, y - 1, expessura, expessura)
+                                    g.FillRectangle(br, x - 1, y - 1, espessura, espessura)
                                 Else
 
-                                    g.FillEllipse(Brushes.Yellow, x, y, expessura, expessura)
+                                    g.FillEllipse(Brushes.Yellow, x, y, espessura, espessura)
                                 End If
                             End Using
                         End Using
@@ -719,7 +719,7 @@ Public Class Form1
         If lblArquivo.Text <> "" Then
             Try
                 Dim oApp As Object
-                Dim ArquivoAneixar As String
+                Dim ArquivoAnexar As String
                 Dim objMsg As Object
                 Dim g As Graphics
                 Dim mascara As Bitmap
@@ -731,7 +731,7 @@ Public Class Form1
                 oApp = CreateObject("Outlook.Application")
                 If Not oApp Is Nothing Then
                     objMsg = oApp.CreateItem(0)
-                    ArquivoAneixar = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
+                    ArquivoAnexar = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
                     If Not Me.lblOutraImagem.Text = "" Then
                         ' The overlay is drawn from its file at the label position onto a canvas
                         ' the size of MinhaImagem. The result replaces MinhaImagem.Image, so the
@@ -751,13 +751,13 @@ Public Class Form1
 
                         Me.MinhaImagem.Image = mixImagem
                     End If
-                    Me.MinhaImagem.Image.Save(ArquivoAneixar, Imaging.ImageFormat.Png)
-                    objMsg.Attachments.Add(ArquivoAneixar)
+                    Me.MinhaImagem.Image.Save(ArquivoAnexar, Imaging.ImageFormat.Png)
+                    objMsg.Attachments.Add(ArquivoAnexar)
                     ' Display(True) is modal. The temporary PNG is deleted only after the message
                     ' window closes.
                     objMsg.Display(True)
-                    If System.IO.File.Exists(ArquivoAneixar) Then
-                        System.IO.File.Delete(ArquivoAneixar)
+                    If System.IO.File.Exists(ArquivoAnexar) Then
+                        System.IO.File.Delete(ArquivoAnexar)
                     End If
                 End If
 
@@ -771,7 +771,7 @@ Public Class Form1
         If lblArquivo.Text <> "" Then
             Try
                 Dim oApp As Object
-                Dim ArquivoAneixar As String
+                Dim ArquivoAnexar As String
                 Dim objMsg As Object
                 Dim g As Graphics
                 Dim mascara As Bitmap
@@ -782,7 +782,7 @@ Public Class Form1
                 oApp = CreateObject("Outlook.Application")
                 If Not oApp Is Nothing Then
                     objMsg = oApp.CreateItem(0)
-                    ArquivoAneixar = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
+                    ArquivoAnexar = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
                     If Not Me.lblOutraImagem.Text = "" Then
                         mascara = New Bitmap(Me.MinhaImagem.Image)
                         imagemMarca = New Bitmap(Me.lblOutraImagem.Text)
@@ -799,11 +799,11 @@ Public Class Form1
 
                         Me.MinhaImagem.Image = mixImagem
                     End If
-                    Me.MinhaImagem.Image.Save(ArquivoAneixar, Imaging.ImageFormat.Png)
-                    objMsg.HTMLBody = "<img id='_x0000_i1025' src=""file:///" & ArquivoAneixar & """>"
+                    Me.MinhaImagem.Image.Save(ArquivoAnexar, Imaging.ImageFormat.Png)
+                    objMsg.HTMLBody = "<img id='_x0000_i1025' src=""file:///" & ArquivoAnexar & """>"
                     objMsg.Display(True)
-                    If System.IO.File.Exists(ArquivoAneixar) Then
-                        System.IO.File.Delete(ArquivoAneixar)
+                    If System.IO.File.Exists(ArquivoAnexar) Then
+                        System.IO.File.Delete(ArquivoAnexar)
                     End If
 
                 End If
