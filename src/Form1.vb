@@ -831,9 +831,8 @@ Public Class Form1
 
     Private Sub InserirMarcaDagua_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InserirMarcaDagua.Click
         Dim conteudo As String = GetSetting(Application.ProductName, "Configuracoes", "MarcaDagua", "")
-        Dim jpgData As Image = MinhaImagem.Image
 
-        Dim gs As Graphics = Graphics.FromImage(jpgData)
+        Dim gs As Graphics = Graphics.FromImage(MinhaImagem.Image)
         Dim fnt As New Font("Arial", 18, System.Drawing.FontStyle.Bold _
                             , GraphicsUnit.Point)
 
