@@ -1003,11 +1003,11 @@ Public Class Form1
 
     Private Sub SalvarEmWordToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalvarEmWordToolStripMenuItem.Click
         Dim destino As String = GetSetting(Application.ProductName, "Configuracoes", "Destino", Application.StartupPath)
-        Dim meusDocumentos As String = Environment.GetFolderPath(Environment.SpecialFolder.InternetCache)
+        Dim pastaCache As String = Environment.GetFolderPath(Environment.SpecialFolder.InternetCache)
         If Me.lblArquivo.Text <> "" Then
             Try
                 Dim ArquivoTemporario As String = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
-                Dim documentoDestino As String = meusDocumentos & "\documento" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".docx"
+                Dim documentoDestino As String = pastaCache & "\documento" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".docx"
                 Dim posX As Integer
                 Dim posY As Integer
                 If Me.lblOutraImagem.Text <> "" Then
