@@ -272,7 +272,6 @@ Public Class Form1
 
 
             caminhoSom = GetSetting(Application.ProductName, "Configuracoes", "Toque", "")
-            nomeArquivoCaptura = ""
             destino = GetSetting(Application.ProductName, "Configuracoes", "Destino", Application.StartupPath)
             ' Clears any previous capture, overlay and drawing first. Minimizing next hides the
             ' form through Form1_Resize, so the window does not appear in its own capture.
@@ -426,8 +425,7 @@ Public Class Form1
         ' continues with the next line.
         On Error Resume Next
         Dim strFolder As String
-        Dim destino As String = Application.ProductName
-        destino = ""
+        Dim destino As String = ""
         If Me.sfd.ShowDialog = DialogResult.OK Then
             strFolder = Me.sfd.SelectedPath
             If strFolder <> "" Then
@@ -509,7 +507,6 @@ Public Class Form1
         Dim x, y As Integer
 
 
-        Dim myFont As New Font("Arial", 20.0F)
         ' Marks are placed 9 px left of the pointer. y is not shifted.
         x = e.X - 9
         y = e.Y
@@ -819,7 +816,6 @@ Public Class Form1
 
             Dim bm As Image = MinhaImagem.Image
             Dim g As System.Drawing.Graphics = Graphics.FromImage(bm)
-            Dim myFont As New Font("Arial", 12.0F)
 
             g.DrawString(cTexto, New Font("Arial", 12, FontStyle.Regular), Brushes.Black, New PointF(0, 0))
             Me.MinhaImagem.Image = bm
@@ -917,11 +913,9 @@ Public Class Form1
         Dim filename As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Microsoft\Internet Explorer\Quick Launch\User Pinned\TaskBar\"
 
         Dim objWS, objSC As Object
-        Dim path, appname As String
+        Dim appname As String
 
         objWS = CreateObject("WScript.Shell")
-
-        path = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
 
         appname = Application.ProductName
 
@@ -943,7 +937,6 @@ Public Class Form1
 
                 If MsgBox("Deseja salvar a imagem?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Salvar como...") = MsgBoxResult.Yes Then
                     Dim destino As String = GetSetting(Application.ProductName, "Configuracoes", "Destino", Application.StartupPath)
-                    Dim img As Image
 
                     If Not Me.lblOutraImagem.Text = "" Then
                         Dim mascara As Bitmap = New Bitmap(Me.MinhaImagem.Image)
@@ -962,7 +955,6 @@ Public Class Form1
                         Me.MinhaImagem.Image = mixImagem
                     End If
 
-                    img = Me.MinhaImagem.Image
                     Me.SaveFileDialog1.FileName = destino & "\imagem" & Replace(Replace(Now.ToString.Replace("/", ""), ":", ""), " ", "_") & ".png"
 
                     Try
@@ -1112,9 +1104,6 @@ Public Class Form1
 
     Private Sub PictureBox1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         PictureBox1.BorderStyle = BorderStyle.None
-        Dim x, y As Single
-        x = e.X
-        y = e.Y
 
         PictureBox1.Cursor = Cursors.Default
     End Sub
@@ -1123,13 +1112,10 @@ Public Class Form1
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             PictureBox1.BorderStyle = BorderStyle.FixedSingle
-            Dim x, y As Single
-            x = e.X
-            y = e.Y
 
             PictureBox1.Cursor = Cursors.SizeAll
-            oldX = x
-            oldY = y
+            oldX = e.X
+            oldY = e.Y
         End If
 
     End Sub
