@@ -855,14 +855,13 @@ Public Class Form1
     ''' and the built-in view.
     ''' </summary>
     Private Sub VisualizarEmTela_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VisualizarEmTela.Click
+        Me.CheckBox1.Checked = True
         If VisualizarEmTela.Checked Then
             VisualizarEmTela.CheckState = CheckState.Unchecked
             ExibirComEditorPadrao.CheckState = CheckState.Checked
-            Me.CheckBox1.Checked = True
             SaveSetting(Application.ProductName, "Configuracoes", "Abrir", False)
             SaveSetting(Application.ProductName, "Configuracoes", "Editor", True)
         Else
-            Me.CheckBox1.Checked = True
             VisualizarEmTela.CheckState = CheckState.Checked
             ExibirComEditorPadrao.CheckState = CheckState.Unchecked
             SaveSetting(Application.ProductName, "Configuracoes", "Abrir", True)
@@ -871,14 +870,13 @@ Public Class Form1
     End Sub
 
     Private Sub ExibirComEditorPadrao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExibirComEditorPadrao.Click
+        Me.CheckBox1.Checked = True
         If ExibirComEditorPadrao.Checked Then
             ExibirComEditorPadrao.CheckState = CheckState.Unchecked
             VisualizarEmTela.CheckState = CheckState.Checked
-            Me.CheckBox1.Checked = True
             SaveSetting(Application.ProductName, "Configuracoes", "Editor", False)
             SaveSetting(Application.ProductName, "Configuracoes", "Abrir", True)
         Else
-            Me.CheckBox1.Checked = True
             ExibirComEditorPadrao.CheckState = CheckState.Checked
             VisualizarEmTela.CheckState = CheckState.Unchecked
             SaveSetting(Application.ProductName, "Configuracoes", "Editor", True)
