@@ -141,15 +141,20 @@ Public Class Destaque
            End Sub)
         ' Virar Horizontal and Virar Vertical leave no mark to check here: libgdiplus does not turn
         ' the pixels of an image made transparent.
+        ' Under Mono the box takes each size it went through back from the window system's answers,
+        ' a moment later, so its size is read, and the next item clicked, once they have come in.
         Ui(Sub() f.RToolStripMenuItem.PerformClick())
+        Thread.Sleep(500)
         Ui(Sub()
                Assert.Equal(New Size(20, 40), f.PictureBox1.Image.Size)
                Assert.Equal(f.PictureBox1.Height * 20 \ 40, f.PictureBox1.Width)
            End Sub)
         Ui(Sub() f.ZoomToolStripMenuItem.PerformClick())
+        Thread.Sleep(500)
         Assert.Equal(PictureBoxSizeMode.Zoom, Ui(Function() f.PictureBox1.SizeMode))
         Dim ampliada As Size = Ui(Function() f.PictureBox1.Size)
         Ui(Sub() f.ZoomToolStripMenuItem1.PerformClick())
+        Thread.Sleep(500)
         Assert.Equal(New Size(ampliada.Width / 2, ampliada.Height / 2), Ui(Function() f.PictureBox1.Size))
         Evento(f, "OnKeyDown", New KeyEventArgs(Keys.Delete))
         Ui(Sub()
