@@ -57,6 +57,10 @@ Public Class Captura
                f.ToolStripButton7.PerformClick()
                janela.Show()
            End Sub)
+        ' The answers to the reset come in before the window goes to the tray, as for a user: under
+        ' Mono a size that comes once it is minimized is lost, and the window then shows at the
+        ' press at its old size, over the other window (whose repaint waits for this thread).
+        Thread.Sleep(300)
         Dim antes As Date = Now
         Dim arquivo As String = Pressionar(2, focar:=Sub() Xdotool("mousemove 200 660 click 1"))
         Ui(Sub() janela.Close())
